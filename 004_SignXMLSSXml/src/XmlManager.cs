@@ -45,6 +45,8 @@ namespace SignXMLSS.Xml
             {
                 this._qscdServerBaseAddress = "https://qscd.digitalsign.pt";
             }
+            // SIGNXMLSS_QSCD_ADDRESS, when set, points at another QSCD server (e.g. a local stand-in).
+            this._qscdServerBaseAddress = Environment.GetEnvironmentVariable("SIGNXMLSS_QSCD_ADDRESS") ?? this._qscdServerBaseAddress;
 
 
         }
