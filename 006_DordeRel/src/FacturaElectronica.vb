@@ -160,7 +160,7 @@ Public Class AdditionalItemPropertyType
 
     '''<remarks/>
     <System.Xml.Serialization.XmlElementAttribute(Namespace:="urn:oasis:names:specification:ubl:schema:xsd:CommonBasicComponents-2")> _
-    Public Value As ValueType
+    Public Value As ValueType1
 
 End Class
 
