@@ -18,9 +18,9 @@ Module Principal
             Exit Sub
         End Try
 
-        ' The first argument must be the caller's version tag. The other six are read as
+        ' The first argument must be the caller's version tag. The other seven are read as
         ' /KEY:value pairs.
-        If Argumentos.Count <> 7 Then
+        If Argumentos.Count <> 8 Then
             Mensagem = "Chamada com argumentos inválidos!"
             EscreverMensagem(Mensagem)
             Exit Sub

@@ -131,13 +131,13 @@ FimProcess:
         EscreverMensagem()
     End Sub
 
-    Private Function RegistarFicheiro(ByVal Msg As String) As Boolean
+    Private Function RegistarFicheiro(ByRef Msg As String) As Boolean
         m_Obj = New ClsImportar(m_Conn, m_dados, m_arg)
         RegistarFicheiro = m_Obj.RegistarFicheiro()
         ' On failure the message from ClsImportar replaces any earlier one.
         If RegistarFicheiro = False Then
             m_arg.Erro = True
-            m_arg.Mensagem = m_Obj.Mensagem
+            Msg = m_Obj.Mensagem
         End If
     End Function
 End Class
