@@ -7,7 +7,7 @@ dotnet build Enterprise.sln
 STUB=stubs/SqlServerStub/bin/Debug/net10.0/SqlServerStub.dll
 if [ -f "$STUB" ] && ! (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; then
   mkdir -p /tmp/sqlstub-data
-  dotnet "$STUB" 14330 /tmp/sqlstub-data > /tmp/sqlstub.log 2>&1 &
+  dotnet "$STUB" 14330 /tmp/sqlstub-data sa=x > /tmp/sqlstub.log 2>&1 &
   STUB_PID=$!
   trap 'kill $STUB_PID 2>/dev/null' EXIT
   for i in $(seq 1 50); do (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null && break; sleep 0.2; done

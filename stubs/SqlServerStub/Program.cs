@@ -3,7 +3,8 @@
 // (no encryption), login, SQL batches, sp_executesql RPCs with parameters, transaction manager requests and
 // attention. Each DATABASE is one SQLite file in <datafolder>; every statement is translated (Tsql.cs) and
 // executed by SQLite through Microsoft.Data.Sqlite, and its results are sent back as TDS tokens.
-// Start: dotnet SqlServerStub.dll <port> <datafolder>
+// Start: dotnet SqlServerStub.dll <port> <datafolder> [user=password ...]
+// With logins given, a login whose user or password differs is refused (error 18456) as SQL Server does.
 using System.Globalization;
 using System.Net;
 using System.Net.Sockets;
@@ -13,8 +14,11 @@ using Microsoft.Data.Sqlite;
 
 static class Program
 {
+    public static readonly Dictionary<string, string> Logins = new(StringComparer.OrdinalIgnoreCase);
+
     static void Main(string[] args)
     {
+        foreach (var l in args.Skip(2)) Logins[l.Split('=')[0]] = l[(l.IndexOf('=') + 1)..];
         Encoding.RegisterProvider(CodePagesEncodingProvider.Instance);
         var dir = Path.GetFullPath(args[1]);
         Directory.CreateDirectory(dir);
@@ -143,6 +147,14 @@ class Session(TcpClient client, string dir)
     {
         int size = Math.Clamp(BitConverter.ToInt32(m, 8), 512, 32767);
         int off = BitConverter.ToUInt16(m, 68), len = BitConverter.ToUInt16(m, 70);
+        var user = Encoding.Unicode.GetString(m, BitConverter.ToUInt16(m, 40), BitConverter.ToUInt16(m, 42) * 2);
+        var pwd = m.Skip(BitConverter.ToUInt16(m, 44)).Take(BitConverter.ToUInt16(m, 46) * 2).Select(b => (byte)(((b ^ 0xA5) << 4 | (b ^ 0xA5) >> 4) & 0xFF)).ToArray();
+        if (Program.Logins.Count > 0 && (!Program.Logins.TryGetValue(user, out var p) || p != Encoding.Unicode.GetString(pwd)))
+        {
+            w.Error(new Exception($"Login failed for user '{user}'."), 18456);
+            w.Done(2, 0, 0);
+            return packetSize;
+        }
         Open(len > 0 ? Encoding.Unicode.GetString(m, off, len * 2) : "master", w);
         w.EnvBin(7, Collation, []);
         const string prog = "Microsoft SQL Server";
@@ -524,12 +536,13 @@ class Tokens : BinaryWriter
         Write((byte)nv.Length); Write(nv); Write((byte)ov.Length); Write(ov);
     }
 
-    public void Error(Exception e)
+    public void Error(Exception e, int login = 0)
     {
         var msg = e is SqliteException s ? Regex.Replace(s.Message, @"^SQLite Error \d+: '(.*)'\.$", "$1", RegexOptions.Singleline) : e.Message;
         int number = e is not SqliteException x ? 50000
             : msg.Contains("no such table") ? 208 : msg.Contains("no such column") ? 207 : msg.Contains("syntax error") ? 102
             : msg.Contains("UNIQUE") ? 2627 : msg.Contains("NOT NULL") ? 515 : 50000;
+        if (login != 0) number = login;
         const string server = "SqlServerStub";
         Write((byte)0xAA);
         Write((ushort)(4 + 1 + 1 + 2 + 2 * msg.Length + 1 + 2 * server.Length + 1 + 4));
