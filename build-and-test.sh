@@ -12,4 +12,5 @@ if [ -f "$STUB" ] && ! (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; then
   trap 'kill $STUB_PID 2>/dev/null' EXIT
   for i in $(seq 1 50); do (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null && break; sleep 0.2; done
 fi
-MONO_IOMAP=all xvfb-run -a dotnet test Enterprise.sln --no-build
+# -noreset: Xvfb otherwise resets when its last client leaves and refuses the next program that starts then.
+MONO_IOMAP=all xvfb-run -a -s "-noreset" dotnet test Enterprise.sln --no-build

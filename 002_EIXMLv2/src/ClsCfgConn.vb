@@ -114,12 +114,8 @@ Public Class ClsCfgConn
             End If
 
             If bOK = True Then
-                'Sugar and Reconstruct Connection String
-                m_ConnectStr = "SERVER=" & m_Server & ";DATABASE=" & m_Basedados & ";User ID=" & _
-                                    m_User & ";Password=" & m_Pwd & ";Connect Timeout=" & _
-                                    CStr(m_TpConn) & ";"
-                ' This parse runs after the string is built, so Connect Timeout in ConnectStr
-                ' keeps the value from before it. Non-numeric or empty text makes CInt throw and
+                ' This parse runs before the string is built, so Connect Timeout in ConnectStr
+                ' takes the configured value. Non-numeric or empty text makes CInt throw and
                 ' falls back to 45.
                 Try
                     m_TpConn = CInt(sTpConn)
@@ -127,6 +123,10 @@ Public Class ClsCfgConn
                     'Default of connection Time
                     m_TpConn = 45
                 End Try
+                'Sugar and Reconstruct Connection String
+                m_ConnectStr = "SERVER=" & m_Server & ";DATABASE=" & m_Basedados & ";User ID=" & _
+                                    m_User & ";Password=" & m_Pwd & ";Connect Timeout=" & _
+                                    CStr(m_TpConn) & ";"
             End If
 
         Else

@@ -91,10 +91,9 @@ Public Class ClsImportar
                 Mensagem = "Falha ao inserir registo do ficheiro."
             Else
                 'Obter ID
-                SqlQuery = "SELECT MAX(IdFile) As Maximo  FROM XML_File "
-                ' The new ID is taken as the highest IdFile. The command still carries the
-                ' transaction, so the uncommitted row is visible. This holds only while no other
-                ' row lands in XML_File in between.
+                SqlQuery = "SELECT @@IDENTITY As Maximo "
+                ' The new ID is the last identity this session inserted, so rows that other
+                ' sessions add to XML_File in between do not change it.
                 With oCmd
                     .CommandType = Data.CommandType.Text
                     .CommandText = SqlQuery
@@ -205,8 +204,8 @@ Public Class ClsImportar
                 Mensagem = "Falha ao inserir registo do documento."
             Else
                 'Obter ID
-                SqlQuery = "SELECT MAX(IdDoc) As Maximo  FROM XML_Doc "
-                ' This is the same MAX lookup as for the file. m_DocID becomes the highest IdDoc,
+                SqlQuery = "SELECT @@IDENTITY As Maximo "
+                ' This is the same lookup as for the file. m_DocID becomes this document's IdDoc,
                 ' which GravarLinha then uses for every line of this document.
                 With oCmd
                     .CommandType = Data.CommandType.Text

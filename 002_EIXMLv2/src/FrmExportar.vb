@@ -48,8 +48,8 @@ Partial Public Class frmExportar
         Arranque.Enabled = True
     End Sub
     ''' <summary>
-    ''' Builds m_file from the rows of one XML_File record, writes it as XML, then sets StatusFile =
-    ''' 0 on that record. Errors are reported through m_arg.Erro and m_arg.Mensagem and are not
+    ''' Builds m_file from the rows of one XML_File record, writes it as XML and, once written, sets
+    ''' StatusFile = 0 on that record. Errors are reported through m_arg.Erro and m_arg.Mensagem and are not
     ''' rethrown.
     ''' </summary>
     Private Sub GerarFicheiroXML()
@@ -210,7 +210,7 @@ Partial Public Class frmExportar
             oRs.Close()
 
             'escrever ficheiro XML
-            WriteXML(m_arg.Ficheiro, m_file)
+            If Not WriteXML(m_arg.Ficheiro, m_file) Then Exit Sub
 
             'actualizar flag do ficheiro
             SqlQuery = "UPDATE XML_file SET StatusFile = 0 " & _
@@ -256,26 +256,27 @@ Partial Public Class frmExportar
                 writer.Close()
             Catch ex As IOException
                 IOex = ex
-                m_arg.Numero = CInt("Erro IO:" & IOex.Message)
+                m_arg.Mensagem = "Erro IO:" & IOex.Message
 
-                m_arg.Erro = False
+                m_arg.Erro = True
+                writer.Close()
                 Resultado = False
             Catch ex As XmlException
                 XMLex = ex
-                m_arg.Numero = CInt("Erro XML:" & XMLex.Message)
-                m_arg.Erro = False
+                m_arg.Mensagem = "Erro XML:" & XMLex.Message
+                m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             Catch ex As XmlSchemaValidationException
                 SCHex = ex
-                m_arg.Numero = CInt("Erro Esquema:" & SCHex.Message)
-                m_arg.Erro = False
+                m_arg.Mensagem = "Erro Esquema:" & SCHex.Message
+                m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             Catch ex As Exception
                 Generex = ex
-                m_arg.Numero = CInt("Erro Geral:" & Generex.Message)
-                m_arg.Erro = False
+                m_arg.Mensagem = "Erro Geral:" & Generex.Message
+                m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             End Try
@@ -283,8 +284,8 @@ Partial Public Class frmExportar
 
         Catch ex As Exception
             Generex = ex
-            m_arg.Numero = CInt("Erro de Serialização:" & Generex.Message)
-            m_arg.Erro = False
+            m_arg.Mensagem = "Erro de Serialização:" & Generex.Message
+            m_arg.Erro = True
             Resultado = False
         End Try
 

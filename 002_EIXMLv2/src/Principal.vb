@@ -37,30 +37,36 @@ Module Principal
         ' validar argumentos
         Args = New ClsArgumentos
         Dim i1 As Integer
-        For i1 = 1 To Argumentos.Count - 1
-            ' Arguments without a leading "/" or a ":" are skipped, and unknown keys are ignored.
-            ' A repeated key keeps its last value. A non-numeric value for a numeric key makes
-            ' CInt raise an exception.
-            If Argumento(CStr(Argumentos(i1)), Arg, Val) Then
-                Select Case Arg
-                    Case "ID"
-                        Args.FileID = CInt("" & Val)
-                    Case "NOME"
-                        Args.Ficheiro = "" & Val
-                    Case "NUMERO"
-                        Args.Numero = CInt("" & Val)
-                    Case "TEMPO"
-                        Args.Tempo = CInt("" & Val)
-                    Case "TIPO"
-                        ' Zero selects import and any other number selects export.
-                        Args.Importar = CInt("" & Val) = 0
-                    Case "CNS"
-                        Args.ConnectString = Val
-                    Case "VISTO"
-                        Args.Campo = CInt("" & Val)
-                End Select
-            End If
-        Next i1
+        Try
+            For i1 = 1 To Argumentos.Count - 1
+                ' Arguments without a leading "/" or a ":" are skipped, and unknown keys are ignored.
+                ' A repeated key keeps its last value. A non-numeric value for a numeric key ends the
+                ' call with the invalid-arguments message.
+                If Argumento(CStr(Argumentos(i1)), Arg, Val) Then
+                    Select Case Arg
+                        Case "ID"
+                            Args.FileID = CInt("" & Val)
+                        Case "NOME"
+                            Args.Ficheiro = "" & Val
+                        Case "NUMERO"
+                            Args.Numero = CInt("" & Val)
+                        Case "TEMPO"
+                            Args.Tempo = CInt("" & Val)
+                        Case "TIPO"
+                            ' Zero selects import and any other number selects export.
+                            Args.Importar = CInt("" & Val) = 0
+                        Case "CNS"
+                            Args.ConnectString = Val
+                        Case "VISTO"
+                            Args.Campo = CInt("" & Val)
+                    End Select
+                End If
+            Next i1
+        Catch ex As Exception
+            Mensagem = "Chamada com argumentos inválidos!"
+            EscreverMensagem(Mensagem)
+            Exit Sub
+        End Try
 
         ' obter ligação
         Dim oConnSetup As New ClsCfgConn(Args.Tempo)

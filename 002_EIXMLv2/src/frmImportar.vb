@@ -30,7 +30,7 @@ Public Class frmImportar
     End Sub
 
     Public Function ReadXML(ByVal FullNameXml As String) As Boolean
-        Dim reader As TextReader
+        Dim reader As TextReader = Nothing
         Dim serializer As New XmlSerializer(GetType(Ficheiro))
         ' Reset so the result depends only on this read.
         m_arg.Erro = False
@@ -39,7 +39,6 @@ Public Class frmImportar
             ' XmlSerializer wraps malformed XML in InvalidOperationException, so most parse errors
             ' land in the general branch rather than the XmlException one.
             m_dados = CType(serializer.Deserialize(reader), Ficheiro)
-            reader.Close()
         Catch ex1 As IOException
             m_arg.Erro = True
             m_arg.Mensagem = "Erro IO:" & ex1.Message
@@ -49,6 +48,8 @@ Public Class frmImportar
         Catch ex As Exception
             m_arg.Erro = True
             m_arg.Mensagem = "Erro Geral:" & ex.Message
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
         Return Not m_arg.Erro
     End Function

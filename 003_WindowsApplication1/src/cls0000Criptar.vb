@@ -50,9 +50,9 @@ Public Class cls0000Criptar
                     mvarMsgErro = "Código de Segurãnça inválido"
                 Case 3
                     mvarMsgErro = "Inicialização(vazio)"
-                Case 5
-                    mvarMsgErro = "Texto de encriptação curto < 6"
                 Case 4
+                    mvarMsgErro = "Texto de encriptação curto < 6"
+                Case 5
                     mvarMsgErro = "Encriptação inválida"
             End Select
             MsgErro = mvarMsgErro

@@ -43,7 +43,7 @@ Public Class frmExport
         ver = Nothing
         'ligar a base de dados
         Try
-            ' The connection stays open for the form's lifetime and is shared with ClsDocExp.
+            ' The connection stays open until the form closes and is shared with ClsDocExp.
             Me.AdoCn = New SqlClient.SqlConnection(Me.m_ConnectString)
             Me.AdoCn.Open()
             Me.bConn = True
@@ -87,6 +87,10 @@ Public Class frmExport
         Me.lblNome.Text = "..."
         Me.bFile = False
         Me.bt_Export.Enabled = False
+    End Sub
+    Private Sub frmExport_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Releases the connection opened at Load.
+        If Me.AdoCn IsNot Nothing Then Me.AdoCn.Close()
     End Sub
     Private Sub bt_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Close.Click
         Me.Close()
@@ -139,6 +143,8 @@ Public Class frmExport
                 xmlDoc.Load(t)
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Me.lblInfo.Text = ex.Message
+                Exit Function
             End Try
 
             Try

@@ -53,13 +53,19 @@ Public Class JobsTests
         Assert.Equal("0/0/0", Contar(db))
     End Sub
 
-    <Fact>
-    Public Sub ExportarEscreveFicheiroEMarcaStatus()
+    ' One XML_File record (IdFile 1) with documents 101 (2 lines) and 102 (1 line), as the invoicing side writes it.
+    Private Shared Function RegistoGestao() As String
         Dim db = NovaBase()
         Valor(db, "INSERT INTO XML_File (NumeroFile, DataFile, EmissorFile, TotalDocFile, NomeFile, StatusFile) VALUES (12, '2024-05-03', 'GC', 2, 'x', -1)")
         Valor(db, "INSERT INTO XML_Doc (IdFile, DocIdDoc, TipoDoc, DataDoc, RefExtDoc, NLinhasDoc) VALUES (1, 101, 1, '2024-05-01', 'ENC 1', 2), (1, 102, 3, '2024-05-02', 'CMP 2', 1)")
         Valor(db, "INSERT INTO XML_Linha (IdDoc, LinIdLinha, ProcIdLinha, StatusProcLinha, RefProdLinha, QtLinha, QtELinha, UnidadeLinha, CustoULinha, CustoPUCLinha, DataEntrega) VALUES " &
               "(1, 1, 7, 3, 'A', 2.5, 1, 'UN', 1.5, 2, '2024-06-01'), (1, 2, 8, 3, 'B', 1, 0, 'KG', 3, 4, '2024-06-02'), (2, 1, 9, 3, 'C', 4, 0, 'UN', 5, 6, '2024-06-03')")
+        Return db
+    End Function
+
+    <Fact>
+    Public Sub ExportarEscreveFicheiroEMarcaStatus()
+        Dim db = RegistoGestao()
         Dim f = Path.Combine(Path.GetTempPath(), db & ".xml")
         Dim mr = Correr("v2.1", "/ID:1", "/NOME:" & f, "/NUMERO:12", "/TEMPO:30", "/TIPO:1",
                         "/CNS:Provider=SQLOLEDB;SERVER=127.0.0.1,14330;UID=sa;Database=" & db & ";Pwd=x", "/VISTO:0")
@@ -71,6 +77,16 @@ Public Class JobsTests
         Assert.Equal("101 Encomenda ENC 1 2|102 Compra CMP 2 1", String.Join("|", docs.Select(Function(d) d.Element(ns + "DocumentoID").Value & " " & d.Element(ns + "Tipo").Value & " " & d.Element(ns + "RefExterna").Value & " " & d.Elements(ns + "Linhas").Count())))
         Dim l = docs(0).Element(ns + "Linhas")
         Assert.Equal("7|A|2.5|1|1.5|2|0|2024-06-01", String.Join("|", {"LinhaProcID", "ProdutoREF", "Qt", "QtE", "CustoU", "CustoPUC", "StatusLinProc", "DataEntrega"}.Select(Function(n) l.Element(ns + n).Value)))
+    End Sub
+
+    ' A file that cannot be written answers with the write error and leaves the record unexported.
+    <Fact>
+    Public Sub ExportarFalhadoNaoMarcaStatus()
+        Dim db = RegistoGestao()
+        Dim mr = Correr("v2.1", "/ID:1", "/NOME:" & Path.Combine(Path.GetTempPath(), db, "x.xml"), "/NUMERO:12", "/TEMPO:30", "/TIPO:1", "/CNS:" & Cns(db), "/VISTO:0")
+        Assert.Equal("FIM-ERRO", mr(0))
+        Assert.StartsWith("Erro de Serialização:", mr(1))
+        Assert.Equal(-1, CInt(Valor(db, "SELECT StatusFile FROM XML_File WHERE IdFile = 1")))
     End Sub
 
     <Theory>

@@ -12,15 +12,15 @@ Public Module ModBase
 
 
     ''' <summary>
-    ''' "hh" is the 12-hour clock, so 14:30 and 02:30 both give '02:30'.
+    ''' "HH" is the 24-hour clock, so 14:30 gives '14:30'.
     ''' </summary>
     Public Function CVHoraTextoSQL(ByVal dt As Date) As String
-        CVHoraTextoSQL = "'" & dt.ToString("hh:mm") & "'"
+        CVHoraTextoSQL = "'" & dt.ToString("HH:mm") & "'"
     End Function
 
 
     Public Function CVHoraTexto(ByVal dt As Date) As String
-        CVHoraTexto = dt.ToString("hh:mm")
+        CVHoraTexto = dt.ToString("HH:mm")
     End Function
 
 
