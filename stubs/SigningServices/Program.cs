@@ -1,4 +1,4 @@
-// Stand-in for the two signing services that 004_SignXMLSSXml talks to and that cannot be had here:
+// Stand-in for the two signing services that SignXMLSSXml talks to and that cannot be had here:
 //  - the local signing service on http://localhost:56016 (POST /ComputeHash, POST /AssembleDocument):
 //    prepares an enveloped XML signature (SignedXml) of a document for a certificate chain and
 //    returns the hash of its SignedInfo; later puts the signature value in the pre-assembled document;
