@@ -1,4 +1,4 @@
-// Stands in for Microsoft SQL Server (used by CvLicenca, EIXMLv2 and 005_PrgCIUS).
+// Stands in for Microsoft SQL Server (used by CvLicenca, EIXMLv2 and PrgCIUS).
 // A small TDS 7.4 listener on 127.0.0.1:<port> speaking what System.Data.SqlClient (Mono) sends: pre-login
 // (no encryption), login, SQL batches, sp_executesql RPCs with parameters, transaction manager requests and
 // attention. Each DATABASE is one SQLite file in <datafolder>; every statement is translated (Tsql.cs) and
