@@ -22,19 +22,19 @@ Partial Class frmMain
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnFechar = New System.Windows.Forms.Button()
         Me.lblArg = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
-        'Button1
+        'btnFechar
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(441, 244)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(104, 44)
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "Fechar"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnFechar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnFechar.Location = New System.Drawing.Point(441, 244)
+        Me.btnFechar.Name = "btnFechar"
+        Me.btnFechar.Size = New System.Drawing.Size(104, 44)
+        Me.btnFechar.TabIndex = 0
+        Me.btnFechar.Text = "Fechar"
+        Me.btnFechar.UseVisualStyleBackColor = True
         '
         'lblArg
         '
@@ -50,13 +50,13 @@ Partial Class frmMain
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(564, 298)
         Me.Controls.Add(Me.lblArg)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnFechar)
         Me.Name = "frmMain"
         Me.Text = "Programa Externo"
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnFechar As System.Windows.Forms.Button
     Friend WithEvents lblArg As System.Windows.Forms.Label
 
 End Class

@@ -11,7 +11,7 @@ Public Class frmMain
         sLista = ListaArgumentos
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFechar.Click
         Me.Close()
     End Sub
 

@@ -7,7 +7,7 @@ Public Class ArranqueTests
         frm.Show()
         Application.DoEvents()
         Assert.Equal("a/b/c", frm.Controls("lblArg").Text)
-        CType(frm.Controls("Button1"), Button).PerformClick()
+        CType(frm.Controls("btnFechar"), Button).PerformClick()
         Application.DoEvents()
         Assert.True(frm.IsDisposed)
     End Sub
