@@ -4,23 +4,19 @@ Module Arranque
  Public Sub Main()
 
         Dim oArg As ArrayList
-        Dim [cObj] As String
-        Dim sDirPath, sLista As String
-        Dim nArg As Integer
+        Dim sLista As String
         Dim sVersao As String = ""
 
         oArg = New ArrayList
         sVersao = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
 
         sLista = ""
-        nArg = 0
         Try
             For nLoop As Integer = 0 To My.Application.CommandLineArgs.Count - 1
                 oArg.Add(My.Application.CommandLineArgs(nLoop))
                 sLista = sLista & IIf(nLoop > 0, "/", "") & My.Application.CommandLineArgs(nLoop)
             Next
 
-            sDirPath = My.Application.Info.DirectoryPath
             Application.Run(New frmMain(oArg, sLista))
         Catch ex As Exception
             MsgBox("MAIN (Erro):" & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Programa Externo v" & sVersao)

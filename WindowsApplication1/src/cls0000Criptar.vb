@@ -77,7 +77,6 @@ Public Class cls0000Criptar
             Dim sub3 As Short
             Dim sub4 As Short
             Dim sub5 As Short
-            Dim Seg1 As String
 
             segur = CodigoSeguranca
             sub1 = Val(Mid(segur, 5, 1))
@@ -89,8 +88,7 @@ Public Class cls0000Criptar
             Mid(segur, 3, 1) = Chr(85 - sub5)
             Mid(segur, 6, 1) = Chr(65 + sub3)
             Mid(segur, 10, 1) = Chr(85 - sub4)
-            Seg1 = Replace(segur, "0", "Z")
-            Seguranca = Seg1
+            Seguranca = Replace(segur, "0", "Z")
         End Get
     End Property
     Public Sub DoEncrypta(ByRef stext As String, ByRef sKeyString As String)
