@@ -69,7 +69,7 @@ namespace SignXMLSS.Xml
             bool wasSuccessful = false;
 
             JArray jsonResponse = Communications.PostmanQscdService.Post(
-                uri: this._qscdServerBaseAddress + QscdServiceAPIs.Signautre_Complete_Totp,
+                uri: this._qscdServerBaseAddress + QscdServiceAPIs.Signature_Complete_Totp,
                 authenticationToken: this._authenticationToken,
                 jsonRequest: signatureRequest.ToString(),
                 wasSuccessful: out wasSuccessful,

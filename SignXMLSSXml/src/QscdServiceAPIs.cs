@@ -6,6 +6,6 @@ namespace SignXMLSS.Communications.APIs
     public static class QscdServiceAPIs
     {
         // Signs the hashes of a request authorised by a TOTP code.
-        public const string Signautre_Complete_Totp = "/api/signature/complete/totp";
+        public const string Signature_Complete_Totp = "/api/signature/complete/totp";
     }
 }
