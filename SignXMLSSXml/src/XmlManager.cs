@@ -70,11 +70,8 @@ namespace SignXMLSS.Xml
             bool oRetVal = false;
             try
             {
-                string documentToSignPath = this._FileXMLtoSign;
-                string certificateChainPath = _CertificadoChain;
-
-                string documentBase64 = System.Convert.ToBase64String(System.IO.File.ReadAllBytes(documentToSignPath));
-                string certificateChainBase64 = System.Convert.ToBase64String(System.IO.File.ReadAllBytes(certificateChainPath));
+                string documentBase64 = System.Convert.ToBase64String(System.IO.File.ReadAllBytes(this._FileXMLtoSign));
+                string certificateChainBase64 = System.Convert.ToBase64String(System.IO.File.ReadAllBytes(_CertificadoChain));
 
                 // The hash and the assembly both go through this local service, so both calls need
                 // the same instance and port.
@@ -92,13 +89,10 @@ namespace SignXMLSS.Xml
                 }
 
                 // This OID must name the same algorithm the local service used for the hash.
-                QscdService qscdService = new QscdService(documentToSignPath, this._SignToken, this._qscdServerBaseAddress, this._CertificadoAlias, this._AuthorizerID, this._AuthorizerSecret, "2.16.840.1.101.3.4.2.1"); //SHA256-OID
+                QscdService qscdService = new QscdService(this._FileXMLtoSign, this._SignToken, this._qscdServerBaseAddress, this._CertificadoAlias, this._AuthorizerID, this._AuthorizerSecret, "2.16.840.1.101.3.4.2.1"); //SHA256-OID
                 string finalSignature = qscdService.CreateSignature(hashToSign);
                 if (string.IsNullOrEmpty(finalSignature))
                 {
-                    // Only the second assignment survives; the Portuguese text is the one
-                    // reported.
-                    m_Mensagem = "Failed to encrypt the hash.";
                     m_Mensagem = "Falha ao encriptar o hash...";
                     return false;
                 }
@@ -106,7 +100,6 @@ namespace SignXMLSS.Xml
                 string assembledDocument;
                 if (!dsService.AssembleDocument(preAssembledDocument, finalSignature, out assembledDocument))
                 {
-                    m_Mensagem = "Failed to perform assembly.";
                     m_Mensagem = "Falha ao processar o assembly.";
                     return false;
                 }
@@ -115,7 +108,6 @@ namespace SignXMLSS.Xml
                 // existing file at this path is overwritten.
                 System.IO.File.WriteAllBytes(this._FileXMLSigned, System.Convert.FromBase64String(assembledDocument));
 
-                m_Mensagem = "Saved signed xml document successfully at: " + Path.GetFullPath(this._FileXMLSigned);
                 m_Mensagem = "Documento XML assinado com sucesso em: " + Path.GetFullPath(this._FileXMLSigned);
 
                 oRetVal = true;
