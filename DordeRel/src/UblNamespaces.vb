@@ -1,6 +1,6 @@
 ''' <summary>
-''' The XML namespaces the added UBL classes name in their XmlType, XmlRoot and XmlElement
-''' attributes; each must match its schema URN character for character.
+''' The XML namespaces that InvoiceType and the UBL-*Types.vb classes name in their XmlType, XmlRoot
+''' and XmlElement attributes; each must match its schema URN character for character.
 ''' </summary>
 Friend Module UblNamespaces
     Friend Const Inv As String = "urn:oasis:names:specification:ubl:schema:xsd:Invoice-2"
