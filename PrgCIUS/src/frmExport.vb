@@ -36,7 +36,7 @@ Public Class frmExport
         Me.m_Senha = StringConexao.Item("PWD").ToString
     End Sub
 
-    Private Sub frmEnc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Exportar Documento CIUS 2.1.1 - "
         Dim ver As System.Version = My.Application.Info.Version
         Me.Text = Me.Text & ver.Major & "." & ver.Minor & "." & ver.Build
@@ -103,7 +103,7 @@ Public Class frmExport
     Private Sub PutText(ByVal s As String)
         Me.InfoTxt.Text = s
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_File.Click
+    Private Sub bt_File_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_File.Click
         With Me.oSave
             .Filter = "Ficheiros XML(*.xml)|*.xml"
             ' Suggested name is sigla, series and a number padded to six digits. For example, FT,
