@@ -123,7 +123,6 @@ Public Class frmExport
     End Sub
     Private Function ExportarDocumento() As Boolean
         Dim dados As New InvoiceType()
-        Dim Idx As Integer = 0
 
         ExportarDocumento = False
 
@@ -137,7 +136,6 @@ Public Class frmExport
             Dim xmlDoc As New XmlDocument()
             ' Stops the parser from fetching external DTDs or entities named in the generated XML.
             xmlDoc.XmlResolver = Nothing
-            Dim NewElem As XmlNode = Nothing
             Dim t As TextReader = New StringReader(Me.m_ObjD.DadosXML)
             Try
                 xmlDoc.Load(t)
@@ -167,7 +165,6 @@ Public Class frmExport
     ''' </summary>
     Private Function ExportarDocumentoOld() As Boolean
         Dim dados As New InvoiceType()
-        Dim Idx As Integer = 0
 
         ExportarDocumentoOld = False
 
