@@ -97,8 +97,7 @@ Public Class frmExport
     End Sub
 
     Private Sub addText(ByVal s As String)
-        ' Appends on a new line using CR LF.
-        Me.InfoTxt.Text = Me.InfoTxt.Text & Chr(13) & Chr(10) & s
+        Me.InfoTxt.Text = Me.InfoTxt.Text & vbCrLf & s
     End Sub
     Private Sub PutText(ByVal s As String)
         Me.InfoTxt.Text = s
