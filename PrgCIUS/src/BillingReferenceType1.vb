@@ -164,7 +164,7 @@ End Class
         
         ''' <summary>
         ''' This is a second InputType element written at position 5, separate from the one at
-        ''' position 2. The C# field name differs only because two fields cannot share a name.
+        ''' position 2. The field name differs only because two fields cannot share a name.
         ''' </summary>
         <System.Xml.Serialization.XmlElementAttribute("InputType", [Namespace]:="urn:jallanor:names:specification:ubl:schema:xsd:BasicComponents-2", Order:=5)>  _
         Public InputType1 As InputType
