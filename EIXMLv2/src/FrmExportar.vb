@@ -62,9 +62,6 @@ Partial Public Class frmExportar
         Dim SqlQuery As String = ""
         Dim oCmd As SqlCommand
         Dim oRs As SqlDataReader
-        Dim Sqlerror As SqlException
-        Dim Dataerror As DataException
-        Dim Generror As Exception
 
         Dim ODoc As Documento = Nothing
         Dim oLin As Linha = Nothing
@@ -223,16 +220,13 @@ Partial Public Class frmExportar
                 .ExecuteNonQuery()
             End With
         Catch ex As SqlException
-            Sqlerror = ex
-            m_arg.Mensagem = "ERRO SQL:" & Sqlerror.Message
+            m_arg.Mensagem = "ERRO SQL:" & ex.Message
             m_arg.Erro = True
         Catch ex As DataException
-            Dataerror = ex
-            m_arg.Mensagem = "ERRO DADOS:" & Dataerror.Message
+            m_arg.Mensagem = "ERRO DADOS:" & ex.Message
             m_arg.Erro = True
         Catch ex As Exception
-            Generror = ex
-            m_arg.Mensagem = "ERRO GERAL:" & Generror.Message
+            m_arg.Mensagem = "ERRO GERAL:" & ex.Message
             m_arg.Erro = True
         End Try
     End Sub
@@ -242,10 +236,6 @@ Partial Public Class frmExportar
         Dim Resultado As Boolean = True
         Dim Serializer As XmlSerializer
         Dim writer As StreamWriter
-        Dim IOex As IO.IOException
-        Dim XMLex As XmlException
-        Dim SCHex As XmlSchemaValidationException
-        Dim Generex As Exception
 
         Try
 
@@ -255,27 +245,23 @@ Partial Public Class frmExportar
                 Serializer.Serialize(writer, Dados)
                 writer.Close()
             Catch ex As IOException
-                IOex = ex
-                m_arg.Mensagem = "Erro IO:" & IOex.Message
+                m_arg.Mensagem = "Erro IO:" & ex.Message
 
                 m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             Catch ex As XmlException
-                XMLex = ex
-                m_arg.Mensagem = "Erro XML:" & XMLex.Message
+                m_arg.Mensagem = "Erro XML:" & ex.Message
                 m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             Catch ex As XmlSchemaValidationException
-                SCHex = ex
-                m_arg.Mensagem = "Erro Esquema:" & SCHex.Message
+                m_arg.Mensagem = "Erro Esquema:" & ex.Message
                 m_arg.Erro = True
                 writer.Close()
                 Resultado = False
             Catch ex As Exception
-                Generex = ex
-                m_arg.Mensagem = "Erro Geral:" & Generex.Message
+                m_arg.Mensagem = "Erro Geral:" & ex.Message
                 m_arg.Erro = True
                 writer.Close()
                 Resultado = False
@@ -283,8 +269,7 @@ Partial Public Class frmExportar
 
 
         Catch ex As Exception
-            Generex = ex
-            m_arg.Mensagem = "Erro de Serialização:" & Generex.Message
+            m_arg.Mensagem = "Erro de Serialização:" & ex.Message
             m_arg.Erro = True
             Resultado = False
         End Try
@@ -302,7 +287,6 @@ Partial Public Class frmExportar
         'Objectos
         Dim myFStream As FileStream
         Dim myStream As StreamWriter
-        Dim myex As Exception
 
 
         'Guardar mensagem de resposta
@@ -315,7 +299,6 @@ Partial Public Class frmExportar
             myStream.Close()
             myFStream.Close()
         Catch ex As Exception
-            myex = ex
 
         End Try
 
