@@ -165,7 +165,7 @@ Partial Public Class frmExportar
                         End If
                         .DataRegisto = CVTextoData("" & oRs.GetValue(oRs.GetOrdinal("DataDoc")))
                         .DocumentoID = CInt("" & oRs.GetValue(oRs.GetOrdinal("DocIdDoc")))
-                        .RefExterna = "" & oRs.GetValue(oRs.GetOrdinal(("RefExtDoc")))
+                        .RefExterna = "" & oRs.GetValue(oRs.GetOrdinal("RefExtDoc"))
                         .TotalLinhas = 0
                     End With
 
@@ -187,7 +187,7 @@ Partial Public Class frmExportar
                 End With
                 With oLin
                     .LinhaID = CInt("" & oRs.GetValue(oRs.GetOrdinal("LinIDLinha")))
-                    .LinhaProcID = CInt("" & oRs.GetValue(oRs.GetOrdinal(("ProcIDLinha"))))
+                    .LinhaProcID = CInt("" & oRs.GetValue(oRs.GetOrdinal("ProcIDLinha")))
                     .ProdutoREF = "" & oRs.GetValue(oRs.GetOrdinal("RefProdLinha"))
                     ' A NULL quantity, cost or date reaches CDec or CVTextoData as an empty
                     ' string. If that throws, the general catch ends the export.
