@@ -74,9 +74,7 @@ Public Class frmImportar
 
     Private Sub LimparFicheiro()
         Try
-            Dim ApagarTXT As String
-            ApagarTXT = AppPath() & "\MR.TXT"
-            System.IO.File.Delete(ApagarTXT)
+            System.IO.File.Delete(AppPath() & "\MR.TXT")
         Catch ex As Exception
 
         End Try
