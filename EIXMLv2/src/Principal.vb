@@ -74,13 +74,13 @@ Module Principal
         If oConnSetup.GetConnectionString(Args.ConnectString) Then
             If oConnSetup.CriarTestarConnection(Conn) Then
                 If Args.Importar Then
-                    Dim frmam As New frmImportar(Args, Conn)
-                    frmam.ShowDialog()
+                    Dim frm As New frmImportar(Args, Conn)
+                    frm.ShowDialog()
                     Conn.Close()
                     Conn.Dispose()
                 Else
-                    Dim frmam As New frmExportar(Args, Conn)
-                    frmam.ShowDialog()
+                    Dim frm As New frmExportar(Args, Conn)
+                    frm.ShowDialog()
                     Conn.Close()
                     Conn.Dispose()
                 End If
