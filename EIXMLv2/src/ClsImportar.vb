@@ -264,7 +264,6 @@ Public Class ClsImportar
         Dim SqlQuery As String = ""
         Dim oCmd As SqlCommand
         Dim hits As Integer
-        Dim oRs As SqlDataReader = Nothing
 
         oCmd = m_Conn.CreateCommand()
         Try
