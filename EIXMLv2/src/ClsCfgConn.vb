@@ -72,9 +72,6 @@ Public Class ClsCfgConn
 
     Public Function GetConnectionString(ByVal sConnectIN As String) As Boolean
         'Obter a string de ligação e as variaveis related
-        Dim sErro As String = ""
-
-        GetConnectionString = False
 
         'Store Connection
         GetConnectionString = SugarDadosConnection(sConnectIN)
