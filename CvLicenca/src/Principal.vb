@@ -24,8 +24,8 @@ Module Principal
 
         If args.Count > 0 Then
             If ((args.Count() = 1) And (CStr(args.Item(0)) = "AC_SS")) Then
-                Dim frmPwdfl1 As New LoginForm1(Posto, ssLicenca)
-                If frmPwdfl1.ShowDialog() = DialogResult.OK Then
+                Dim frmLogin As New LoginForm1(Posto, ssLicenca)
+                If frmLogin.ShowDialog() = DialogResult.OK Then
                     Dim RegistoDoLic As New Registo(Posto, ssLicenca)
                     RegistoDoLic.ShowDialog()
                 End If
