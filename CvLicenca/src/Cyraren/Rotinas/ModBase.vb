@@ -14,15 +14,11 @@ Public Module ModBase
     End Function
 
     Public Function CVHoraTextoSQL(ByVal dt As Date) As String
-        Dim sStr As String
-        sStr = "'" & dt.ToString("HH:mm") & "'"
-        Return sStr
+        Return "'" & dt.ToString("HH:mm") & "'"
     End Function
 
     Public Function CVHoraTexto(ByVal dt As Date) As String
-        Dim sStr As String
-        sStr = dt.ToString("HH:mm")
-        Return sStr
+        Return dt.ToString("HH:mm")
     End Function
     ''' <summary>
     ''' A '-' at position 5 means year-first text. Otherwise day-first "dd?MM?yyyy" is assumed.
@@ -55,9 +51,7 @@ Public Module ModBase
     End Function
 
     Public Function CVDataTextoSQL(ByVal dt As Date) As String
-        Dim sStr As String
-        sStr = "'" & dt.ToString("yyyy-MM-dd") & "'"
-        Return sStr
+        Return "'" & dt.ToString("yyyy-MM-dd") & "'"
     End Function
 
 
