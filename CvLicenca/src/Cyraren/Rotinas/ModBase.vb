@@ -73,7 +73,7 @@ Public Module ModBase
     ''' gives 12.
     ''' </summary>
     Public Function ValMoeda(ByVal sNumero As String, ByVal nDec As Short) As Decimal
-        Return Math.Round(Val(sNumero), CInt(nDec))
+        Return Math.Round(Val(sNumero), nDec)
     End Function
 
 
