@@ -267,7 +267,6 @@ Public Module ModBase
         Dim sch As String
         InserirDATABASE = ""
         Try
-            InserirDATABASE = ""
             iPosOld = InStr(1, UCase(sconn), UCase("DATABASE="))
             If iPosOld > 0 Then
                 ' The ';' search starts after the key, so everything from the next ';' onward is
