@@ -119,23 +119,23 @@ Public Module ModBase
     ''' plus infinity, so -2.315 gives -2.31.
     ''' </summary>
     Public Function CalculoIva(ByVal IsentoIva As Boolean, ByVal Incidencia As Decimal, ByVal nTxIva As Decimal, ByVal nCasasDec As Integer) As Decimal
-        Dim x As Decimal
-        Dim y As Decimal
-        Dim z As Decimal
+        Dim nArredondado As Decimal
+        Dim nEscalado As Decimal
+        Dim nIva As Decimal
 
         If IsentoIva = False Then
-            z = Incidencia * nTxIva
-            y = z * 10 ^ nCasasDec
-            x = Int(y)
-            If ((y - x) >= 0.5) Then
-                x = x + 1
+            nIva = Incidencia * nTxIva
+            nEscalado = nIva * 10 ^ nCasasDec
+            nArredondado = Int(nEscalado)
+            If ((nEscalado - nArredondado) >= 0.5) Then
+                nArredondado = nArredondado + 1
             End If
-            z = x / 10 ^ nCasasDec
+            nIva = nArredondado / 10 ^ nCasasDec
         Else
-            z = 0
+            nIva = 0
         End If
 
-        CalculoIva = z
+        CalculoIva = nIva
     End Function
 
     ''' <summary>
@@ -143,26 +143,26 @@ Public Module ModBase
     ''' and VAT of 2.30, with the same half-up rounding as CalculoIva.
     ''' </summary>
     Public Function CalculoIvaInc(ByVal IsentoIva As Boolean, ByVal Incidencia As Decimal, ByVal nTxIva As Double, ByVal nCasasDec As Integer) As Decimal
-        Dim x As Decimal
-        Dim y As Decimal
-        Dim z As Decimal
-        Dim w As Decimal
-        Dim a As Decimal
+        Dim nIva As Decimal
+        Dim nEscalado As Decimal
+        Dim nArredondado As Decimal
+        Dim nBase As Decimal
+        Dim nResultado As Decimal
 
         If IsentoIva = False Then
-            w = Incidencia / (1 + nTxIva)
-            x = Incidencia - w
-            y = x * 10 ^ nCasasDec
-            z = Int(y)
-            If ((y - z) >= 0.5) Then
-                z = z + 1
+            nBase = Incidencia / (1 + nTxIva)
+            nIva = Incidencia - nBase
+            nEscalado = nIva * 10 ^ nCasasDec
+            nArredondado = Int(nEscalado)
+            If ((nEscalado - nArredondado) >= 0.5) Then
+                nArredondado = nArredondado + 1
             End If
-            a = z / 10 ^ nCasasDec
+            nResultado = nArredondado / 10 ^ nCasasDec
         Else
-            a = 0
+            nResultado = 0
         End If
 
-        CalculoIvaInc = a
+        CalculoIvaInc = nResultado
     End Function
 
 
